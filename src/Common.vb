@@ -31,7 +31,7 @@ Module Common
     Public Buf, strTestoOut, strChar As String
     Public A, N, intI, intN, intAzione As Integer
 
-    Public sStartupPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules(0).FullyQualifiedName)
+    Public sStartupPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
     ' Master Password
     Public sMasterFile As String = sStartUpPath + "\master.dat"

@@ -38,12 +38,12 @@ Partial Public Class frmMain
 
         '' Mostro frmLogin
         If My.Forms.frmLogin.ShowDialog() = Windows.Forms.DialogResult.Yes Then
-            ' Only a Yes result from the login enables the main form; any other result closes
-            ' it.
+            ' Only a Yes result from the login enables the main form; any other result ends
+            ' the program.
             Me.Enabled = True
         Else
             Me.Enabled = False
-            Me.Close()
+            End
         End If
 
     End Sub
@@ -89,9 +89,9 @@ Partial Public Class frmMain
                     .Columns.Add(fnCaricaLingua(sSysLingua, 9), 100, HorizontalAlignment.Left)
 
                     For intN = 0 To Directory.GetFiles(sStartupPath & "\idcodedata").Length - 1
-                        ' Keep only the name after the last backslash, e.g.
+                        ' Keep only the file's name, whatever the separator, e.g.
                         ' "\...\idcodedata\mail.xml" becomes "mail.xml".
-                        strFile = Directory.GetFiles(sStartupPath & "\idcodedata")(intN).Substring(Directory.GetFiles(sStartupPath & "\idcodedata")(intN).LastIndexOf("\") + 1)
+                        strFile = Path.GetFileName(Directory.GetFiles(sStartupPath & "\idcodedata")(intN))
                         dsXml = New DataSet("XmlDataFile")
                         dsXml.ReadXml(sStartupPath & "\idcodedata\" & strFile)
                         ' subScriviDati writes one record per file, so this normally adds one
