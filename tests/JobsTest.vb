@@ -7,6 +7,7 @@ Public Class JobsTest
     Private ReadOnly lstShown As New List(Of String)
     Private ReadOnly lstTimers As New List(Of Timer)
 
+    ' Each test starts as a fresh program would: its own folder, the module's row index at 0.
     Public Sub New()
         Directory.CreateDirectory(sDir)
         sStartupPath = sDir
@@ -48,8 +49,10 @@ Public Class JobsTest
                                                                 End Sub)
     End Sub
 
-    Private Function Start(ByVal sPsw As String) As frmMain
-        LogInWith(sPsw)
+    ' Starts with a master password already chosen, and logs in.
+    Private Function Start() As frmMain
+        WriteMaster("segreta")
+        LogInWith("segreta")
         My.Forms.frmMain.Show()
         Return My.Forms.frmMain
     End Function
@@ -147,8 +150,7 @@ Public Class JobsTest
 
     <Fact>
     Sub Inserire_WritesTheCodesThroughFnCrypt()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         main.txtIdentificativo.Text = "mail"
         main.txtCodice2.Text = "p4ss"
         Answer(DialogResult.Yes)
@@ -162,8 +164,8 @@ Public Class JobsTest
         main.btnInserire.PerformClick()
         Assert.Equal({"mail", "", fnCrypt("p4ss"), ""}, Record("mail"))
 
-        Answer(DialogResult.OK)
         main.txtCodice1.Text = ""
+        Answer(DialogResult.OK)
         main.btnInserire.PerformClick()
         main.txtIdentificativo.Text = ""
         main.txtCodice1.Text = "altro"
@@ -175,8 +177,7 @@ Public Class JobsTest
 
     <Fact>
     Sub Rimuovere_DeletesTheCheckedRecords()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         main.subScriviDati("mail", "a", "", "")
         main.subScriviDati("banca", "b", "", "")
         main.TabControlMain.SelectedIndex = 1
@@ -189,8 +190,7 @@ Public Class JobsTest
 
     <Fact>
     Sub Riepilogo_ListsEveryRecordAsTyped()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         main.subScriviDati("banca", "12345", "", "Zq!9")
         main.subScriviDati("mail", "p4ss", "x", "y")
         main.TabControlMain.SelectedIndex = 2
@@ -199,8 +199,7 @@ Public Class JobsTest
 
     <Fact>
     Sub Info_ShowsTheVersionAndOpensTheSite()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         main.TabControlMain.SelectedIndex = 3
         Assert.Equal("IdCode 1.0", main.LinkLabel.Text)
         Assert.Equal(fnCaricaLingua(sSysLingua, 20), main.TextBoxLicenzaUso.Text)
@@ -216,8 +215,7 @@ Public Class JobsTest
 
     <Fact>
     Sub ResetMasterPsw_DeletesTheMasterFileAndCloses()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         Answer(DialogResult.Yes)
         main.mnuResetPsw.PerformClick()
         Assert.Equal({fnCaricaLingua(sSysLingua, 19)}, lstShown)
@@ -228,16 +226,14 @@ Public Class JobsTest
 
     <Fact>
     Sub EsciMenu_ClosesTheMainWindow()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         main.mnuEsci.PerformClick()
         Assert.True(main.IsDisposed)
     End Sub
 
     <Fact>
     Sub SoftKeyboard_HighlightsAndGivesUpThePanelsHeight()
-        WriteMaster("segreta")
-        Dim main As frmMain = Start("segreta")
+        Dim main As frmMain = Start()
         Dim iHeight As Integer = main.TabControlMain.Height
         main.txtCodice1.Focus()
         Assert.Equal({Color.LightGoldenrodYellow, True, iHeight - 80}, {main.txtCodice1.BackColor, main.InputPanel.Enabled, main.TabControlMain.Height})
