@@ -2,7 +2,7 @@ Option Explicit On
 Imports System.Xml
 
 Module Common
-    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
 
     Function HyperJump(ByVal URL As String) As Long
         HyperJump = ShellExecute(0&, vbNullString, URL, vbNullString, vbNullString, 1)
@@ -49,7 +49,7 @@ Module Lingua
         Select Case sLingua
             Case "ITA"
                 If iElemento = 1 Then
-                    sTradotta = "管理员密码          "
+                    sTradotta = "Master Password"
                 ElseIf iElemento = 2 Then
                     sTradotta = "Master Password NON trovata"
                 ElseIf iElemento = 3 Then
@@ -79,7 +79,7 @@ Module Lingua
                 ElseIf iElemento = 14 Then
                     sTradotta = "Dati Esistenti"
                 ElseIf iElemento = 15 Then
-                    sTradotta = "重置MasterPsw    "
+                    sTradotta = "Reset MasterPsw"
                 ElseIf iElemento = 16 Then
                     sTradotta = "L'identificativo immesso per l'archivio è già esistente." & vbNewLine & _
                     "Sovrascrivere i dati esistenti?"
@@ -89,7 +89,7 @@ Module Lingua
                     sTradotta = "Per procedere compilare i campi richiesti"
                 ElseIf iElemento = 19 Then
                     sTradotta = "Il programma verrà ora chiuso." & vbNewLine & _
-                    "继续?        "
+                    "Procedere?"
                 ElseIf iElemento = 20 Then
                     sTradotta = "Si concede all'utente una licenza non esclusiva per l'uso del software costituito dalle informazioni contenute sul CD-ROM ed eventuale documentazione allegata." & vbNewLine & vbNewLine & _
                     "La presente licenza non potrà essere ceduta, sublicenziata oppure trasferita dall'utente a terzi." & vbNewLine & vbNewLine & _

@@ -50,8 +50,8 @@ Partial Public Class frmMain
 
     Private Sub btnInserire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInserire.Click
         ' An identifier and at least one of the three codes are needed before anything is
-        ' written.
-        If txtIdentificativo.Text <> "" And (txtCodice1.Text <> "" Or txtCodice2.Text <> "" Or txtCodice3.Text <> "") Then
+        ' written; the identifier becomes the file name, so it may hold no folder separator.
+        If txtIdentificativo.Text <> "" And txtIdentificativo.Text.IndexOfAny(Path.GetInvalidFileNameChars()) < 0 And Not txtIdentificativo.Text.Contains("\") And (txtCodice1.Text <> "" Or txtCodice2.Text <> "" Or txtCodice3.Text <> "") Then
             '' Se il file esiste
             If File.Exists(sStartupPath & "\idcodedata\" & txtIdentificativo.Text & ".xml") Then
                 If MsgBox(fnCaricaLingua(sSysLingua, 16), MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -126,7 +126,7 @@ Partial Public Class frmMain
 
     Private Sub btnEliminare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEliminare.Click
         If lstEliminare.Items.Count = 0 Then Exit Sub
-        If MsgBox("继续?     ", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+        If MsgBox(fnCaricaLingua(sSysLingua, 17), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             ' Walk backwards because Remove shifts later items down, and a forward loop would
             ' skip the item after each one removed.
             For intN = lstEliminare.Items.Count - 1 To 0 Step -1

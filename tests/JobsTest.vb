@@ -171,8 +171,13 @@ Public Class JobsTest
         main.txtCodice1.Text = "altro"
         Answer(DialogResult.OK)
         main.btnInserire.PerformClick()
-        Assert.Equal({fnCaricaLingua(sSysLingua, 17), fnCaricaLingua(sSysLingua, 16), fnCaricaLingua(sSysLingua, 18), fnCaricaLingua(sSysLingua, 18)}, lstShown)
+        ' An identifier with a folder in it is refused like an empty one.
+        main.txtIdentificativo.Text = "..\fuori"
+        Answer(DialogResult.Yes)
+        main.btnInserire.PerformClick()
+        Assert.Equal({fnCaricaLingua(sSysLingua, 17), fnCaricaLingua(sSysLingua, 16), fnCaricaLingua(sSysLingua, 18), fnCaricaLingua(sSysLingua, 18), fnCaricaLingua(sSysLingua, 18)}, lstShown)
         Assert.Single(Directory.GetFiles(sDir & "/idcodedata"))
+        Assert.False(File.Exists(sDir & "/fuori.xml"))
     End Sub
 
     <Fact>
