@@ -34,7 +34,7 @@ Module Common
     Public sStartupPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
     ' Master Password
-    Public sMasterFile As String = sStartUpPath + "\master.dat"
+    Public sMasterFile As String = sStartupPath + "\master.dat"
     Public sMasterPsw As String = ""
     Public sSysLingua As String = System.Globalization.CultureInfo.CurrentCulture.Parent.ThreeLetterISOLanguageName.ToUpper
     ' per controllare se il programma è aperto da dio:

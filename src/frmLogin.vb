@@ -8,7 +8,7 @@ Imports System.Text.RegularExpressions
 
 Public Class frmLogin
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         lblEtichetta.Text = Lingua.fnCaricaLingua(sSysLingua, 1)
         lblMasterPsw1.Text = Lingua.fnCaricaLingua(sSysLingua, 2)
