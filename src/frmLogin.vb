@@ -29,8 +29,8 @@ Public Class frmLogin
         End If
 
         txtMasterPassword.Text = ""
-        lblMasterPsw1.Visible = (IIf(sMasterPsw = "", True, False))
-        pbarPsw.Visible = (IIf(sMasterPsw = "", True, False))
+        lblMasterPsw1.Visible = (sMasterPsw = "")
+        pbarPsw.Visible = (sMasterPsw = "")
 
     End Sub
 
@@ -89,11 +89,11 @@ Public Class frmLogin
         End If
     End Sub
 
-    Sub fnCalcolaPswEff(ByVal sPsw)
+    Sub fnCalcolaPswEff(ByVal sPsw As String)
         Dim score As Integer = 0
 
         'One point for a length greater than 6
-        If sPsw.ToString.Length > 6 Then
+        If sPsw.Length > 6 Then
             score += 1
         End If
 
@@ -113,7 +113,7 @@ Public Class frmLogin
         End If
 
         'Add a point if it length is >= 8 chars
-        If (sPsw.ToString.Length >= 8) Then
+        If (sPsw.Length >= 8) Then
             score += 1
         End If
 
