@@ -100,7 +100,6 @@ Partial Public Class frmMain
                             ' Upper bound 3 gives four slots, one for each of the four columns
                             ' added above.
                             ReDim listSubItems(3)
-                            liItem = New ListViewItem()
                             listSubItems(0) = dsXml.Tables("record").Rows(intI).Item("id").ToString
                             ' Codes were passed through fnCrypt when saved, so showing the
                             ' typed text here relies on fnCrypt undoing its own output.
@@ -131,7 +130,7 @@ Partial Public Class frmMain
             ' skip the item after each one removed.
             For intN = lstEliminare.Items.Count - 1 To 0 Step -1
                 If lstEliminare.Items(intN).Checked Then
-                    Dim liItem As New ListViewItem
+                    Dim liItem As ListViewItem
                     ' The item keeps its Text after removal, so the file name is still
                     ' available for the delete below.
                     liItem = lstEliminare.Items(intN)
