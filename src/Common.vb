@@ -5,7 +5,7 @@ Module Common
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
 
     Function HyperJump(ByVal URL As String) As Long
-        HyperJump = ShellExecute(0&, vbNullString, URL, vbNullString, vbNullString, 1)
+        HyperJump = ShellExecute(IntPtr.Zero, vbNullString, URL, vbNullString, vbNullString, 1)
     End Function
 
     Public Function fnCrypt(ByVal Text As String) As String
