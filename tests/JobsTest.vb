@@ -241,7 +241,7 @@ Public Class JobsTest
         Dim main As frmMain = Start()
         Dim iHeight As Integer = main.TabControlMain.Height
         main.txtCodice1.Focus()
-        Assert.Equal({Color.LightGoldenrodYellow, True, iHeight - 80}, {main.txtCodice1.BackColor, main.InputPanel.Enabled, main.TabControlMain.Height})
+        Assert.Equal({Color.LightGoldenrodYellow, True, iHeight - main.InputPanel.Bounds.Height}, {main.txtCodice1.BackColor, main.InputPanel.Enabled, main.TabControlMain.Height})
         main.TabControlMain.SelectedIndex = 1
         main.lstEliminare.Focus()
         Assert.Equal({SystemColors.Window, Color.LightGoldenrodYellow, False, iHeight}, {main.txtCodice1.BackColor, main.lstEliminare.BackColor, main.InputPanel.Enabled, main.TabControlMain.Height})
